@@ -469,6 +469,8 @@ Module Module1
                         sumXX = 0
                         sumY = atnMax
                         sumXY = 0
+                        coefA = atnMax
+                        coefB = 0
 
                     Else
 
@@ -508,16 +510,16 @@ Module Module1
                     ' magnified 3000 times per degree.
                     px = 2 * tmp + 1
                     py = height3 / 2 - (atnMax - angleRef) * 3000
-                    If py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(0))
+                    If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(0))
                     px = 2 * tmp + 2
                     py = height3 / 2 - (atnMax - angleRef) * 3000
-                    If py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(0))
+                    If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(0))
                     px = 2 * tmp + 1
                     py = height3 / 2 - (pred - angleRef) * 3000
-                    If py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(color3))
+                    If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(color3))
                     px = 2 * tmp + 2
                     py = height3 / 2 - (pred - angleRef) * 3000
-                    If py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(color3))
+                    If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(color3))
 
                     prec = 1000000
                     ' Truncated to six decimals for display.
@@ -663,7 +665,7 @@ Module Module1
                         ' 100 pixels per unit of change. Body 1's growth is drawn upward; body 2's
                         ' distance from x2init is drawn downward.
                         py = height3 / 2 - (rr - scale) * 100
-                        If px < ScaleWidth3 Then bmp2.SetPixel(px, py, QBcolor(color3))
+                        If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp2.SetPixel(px, py, QBcolor(color3))
 
                     Else
 
@@ -674,7 +676,7 @@ Module Module1
                         xpos = ni * ScaleWidth3 / titer
                         px = xpos + 1
                         py = height3 / 2 + (rr - x2init) * 100
-                        If px < ScaleWidth3 Then bmp2.SetPixel(px, py, QBcolor(color3))
+                        If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp2.SetPixel(px, py, QBcolor(color3))
 
                         dxv = x(1) - x11
                         dv = y(1) - y11
@@ -682,7 +684,7 @@ Module Module1
                         rr = Math.Sqrt(rsq)
                         px = xpos + 1
                         py = height3 / 2 - (rr - scale) * 100
-                        If px < ScaleWidth3 Then bmp2.SetPixel(px, py, QBcolor(color3))
+                        If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp2.SetPixel(px, py, QBcolor(color3))
                     End If
 
                 End If

@@ -42,6 +42,10 @@ Public Class Jobs
         Assert.True(Count(bmp1, Color.Black) > 10)
         Assert.True(Count(bmp1, Color.Green) > 10)
         Assert.True(Count(bmp2, QBcolor(color3)) > 500)
+        ' Unequal masses: the separation's curve leaves the plot at the top.
+        f.TMass2.Text = "2"
+        f.ButtonCalc.PerformClick()
+        Assert.Equal("2000", f.Tactive.Text)
     End Sub
 
     <Fact>
@@ -69,6 +73,10 @@ Public Class Jobs
         Assert.NotEqual(0.0, Val(f3.Ta.Text))
         Assert.NotEqual(0.0, Val(f3.Tb.Text))
         Assert.NotEqual(0.0, Val(f3.Tpred.Text))
+        ' More than 196 revolutions: the plot runs out of columns.
+        f.Tc.Text = "0" : f.Tx1init.Text = "1.8" : f.Titer.Text = "21000"
+        f.ButtonCalc.PerformClick()
+        Assert.Equal("21000", f.Tactive.Text)
     End Sub
 
     <Fact>
