@@ -1,9 +1,7 @@
 Public Class Form3
     Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim w As Object = Form1.Width
-        Dim H As Object = Form1.Height
         ' Opens flush against the right edge of Form1, at the top of the screen.
-        Me.Location = New Point(w, 0)
+        Me.Location = New Point(Form1.Width, 0)
     End Sub
 
     Private Sub ButtonClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClear.Click
