@@ -703,13 +703,12 @@ Module Module1
         ' Bahnverlaufsextrapolation, xt(2), yt(2), dt
 
 
-        Dim k, t1, h01, h02, h11, h12 As Object ' lokale Variablen die nicht
+        Dim k, t1, h11, h12 As Object ' lokale Variablen die nicht
         ' gesichert ab geblähter Stack bei Aufruf
 
 
         k = Int(t / dt)
         t1 = t - k * dt
-        h01 = t - 20 * dt
         ' k whole steps back plus the fraction t1. Slot k+1 is one step older than slot k, so this
         ' moves back from xn(k) by t1. Example: dt = 0.01, t = 0.035 gives k = 3 and xt = xn(3) +
         ' 0.5·(xn(4) − xn(3)).
@@ -722,9 +721,9 @@ Module Module1
         Else
 
             h11 = (xn(dim4) - xn(dim4 - 1)) / dt
-            xt(j) = xn(dim4) + h11 * (t - 20 * dt)
+            xt(j) = xn(dim4) + h11 * (t - dim4 * dt)
             h12 = (yn(dim4) - yn(dim4 - 1)) / dt
-            yt(j) = yn(dim4) + h12 * (t - 20 * dt)
+            yt(j) = yn(dim4) + h12 * (t - dim4 * dt)
 
         End If
     End Sub
