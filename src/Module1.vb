@@ -135,14 +135,13 @@ Module Module1
             Form3.Ta.Top = 320
             Form3.Tb.Top = 320
             Form3.La.Left = 130
-            ' dim4 doubles as a 20-pixel gap, so changing it moves these controls.
-            Form3.Ta.Left = Form3.La.Left + Form3.La.Width + dim4
-            Form3.Lb.Left = Form3.Ta.Left + Form3.Ta.Width + dim4
-            Form3.Tb.Left = Form3.Lb.Left + Form3.Lb.Width + dim4
-            Form3.Lpred.Left = Form3.La.Left - dim4
+            Form3.Ta.Left = Form3.La.Left + Form3.La.Width + 20
+            Form3.Lb.Left = Form3.Ta.Left + Form3.Ta.Width + 20
+            Form3.Tb.Left = Form3.Lb.Left + Form3.Lb.Width + 20
+            Form3.Lpred.Left = Form3.La.Left - 20
             Form3.Tpred.Left = Form3.Ta.Left
             Form3.Lrev.Left = Form3.Lb.Left
-            Form3.Trev.Left = Form3.Tb.Left + dim4
+            Form3.Trev.Left = Form3.Tb.Left + 20
             Form3.Ta.Visible = True
             Form3.Tb.Visible = True
             Form3.Tpred.Visible = True
