@@ -45,7 +45,7 @@ Module Module1
         Dim sumN, sumX, sumXb, sumXX, sumY, sumXY As Object
         Dim xc, yc, vxc, vyc, vxbase, vybase As Object
         Dim width1, height1, width3, height3, xpos As Object
-        Dim ti1j0, ti2j0, dxv, dv, profile As Object
+        Dim ti1j0, ti2j0, dx, dy, profile As Object
         Dim Tvalues As Object
         Dim px, py As Integer
         Dim color1 As Color
@@ -278,9 +278,9 @@ Module Module1
                 ay(i) = 0
                 For j = 0 To tn_object
                     If i <> j Then
-                        dxv = x(i) - x(j)
-                        dv = y(i) - y(j)
-                        rsq = dxv * dxv + dv * dv
+                        dx = x(i) - x(j)
+                        dy = y(i) - y(j)
+                        rsq = dx * dx + dy * dy
                         rr = Math.Sqrt(rsq)
                         r3 = rsq * rr
                         ' With c not above zero the delay is zero and the force is instantaneous
@@ -351,20 +351,20 @@ Module Module1
 
                         ' The distance is recomputed to the retarded position, so both magnitude
                         ' and direction of the pull use the delayed source.
-                        dxv = x(i) - xt(j)
-                        dv = y(i) - yt(j)
-                        rsq = dxv * dxv + dv * dv
+                        dx = x(i) - xt(j)
+                        dy = y(i) - yt(j)
+                        rsq = dx * dx + dy * dy
                         rr = Math.Sqrt(rsq)
                         r3 = rsq * rr
                         coefA = G * m(j) / r3
-                        ax(i) = ax(i) + coefA * dxv
-                        ay(i) = ay(i) + coefA * dv
+                        ax(i) = ax(i) + coefA * dx
+                        ay(i) = ay(i) + coefA * dy
                     End If
                 Next j
             Next i
             ' berechne die Geschwindigkeiten und die Positionen des i-ten Objekts
             For i = 0 To tn_object
-                ' coefA·dxv points from the source towards body i, so the subtraction makes the
+                ' coefA·dx points from the source towards body i, so the subtraction makes the
                 ' pull attractive. Position then advances with the already updated velocity
                 ' (semi-implicit Euler). All accelerations were computed before any body moved, so
                 ' body order does not matter.
@@ -412,9 +412,9 @@ Module Module1
 
             Next k
 
-            dxv = x1(0) - x0(0)
-            dv = y1(0) - y0(0)
-            rsq = dxv * dxv + dv * dv
+            dx = x1(0) - x0(0)
+            dy = y1(0) - y0(0)
+            rsq = dx * dx + dy * dy
             rr1(0) = Math.Sqrt(rsq)
 
 
@@ -597,10 +597,10 @@ Module Module1
                     End Select
 
                     If methode = 0 Then
-                        dxv = x(i) - x11
-                        dv = y(i) - y11
-                        px = width1 / 2 + dxv * zoom
-                        py = height1 / 2 - dv * zoom
+                        dx = x(i) - x11
+                        dy = y(i) - y11
+                        px = width1 / 2 + dx * zoom
+                        py = height1 / 2 - dy * zoom
 
                         ' SetPixel raises an error outside the 320×284 bitmap. At zoom 3 bodies
                         ' must stay within about ±53 units horizontally and ±47 vertically of the
@@ -609,10 +609,10 @@ Module Module1
 
                     Else
 
-                        dxv = x(i) - x11
-                        dv = y(i) - y11
-                        px = width1 / 2 + dxv * zoom
-                        py = height1 / 2 - dv * zoom
+                        dx = x(i) - x11
+                        dy = y(i) - y11
+                        px = width1 / 2 + dx * zoom
+                        py = height1 / 2 - dy * zoom
                         bmp1.SetPixel(px, py, QBcolor(i * 2))
 
                     End If
@@ -655,9 +655,9 @@ Module Module1
 
                     If tn_object = 1 Then
 
-                        dxv = x(1) - x11
-                        dv = y(1) - y11
-                        rsq = dxv * dxv + dv * dv
+                        dx = x(1) - x11
+                        dy = y(1) - y11
+                        rsq = dx * dx + dy * dy
                         rr = Math.Sqrt(rsq)
                         xpos = ni * ScaleWidth3 / titer
                         px = xpos + 1
@@ -668,18 +668,18 @@ Module Module1
 
                     Else
 
-                        dxv = x(2) - x11
-                        dv = y(2) - y11
-                        rsq = dxv * dxv + dv * dv
+                        dx = x(2) - x11
+                        dy = y(2) - y11
+                        rsq = dx * dx + dy * dy
                         rr = Math.Sqrt(rsq)
                         xpos = ni * ScaleWidth3 / titer
                         px = xpos + 1
                         py = height3 / 2 + (rr - x2init) * 100
                         If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp2.SetPixel(px, py, QBcolor(color3))
 
-                        dxv = x(1) - x11
-                        dv = y(1) - y11
-                        rsq = dxv * dxv + dv * dv
+                        dx = x(1) - x11
+                        dy = y(1) - y11
+                        rsq = dx * dx + dy * dy
                         rr = Math.Sqrt(rsq)
                         px = xpos + 1
                         py = height3 / 2 - (rr - scale) * 100
