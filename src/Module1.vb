@@ -509,10 +509,10 @@ Module Module1
                     ' magnified 3000 times per degree.
                     px = 2 * tmp + 1
                     py = height3 / 2 - (atnMax - angleRef) * 3000
-                    If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(0))
+                    If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(black))
                     px = 2 * tmp + 2
                     py = height3 / 2 - (atnMax - angleRef) * 3000
-                    If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(0))
+                    If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(black))
                     px = 2 * tmp + 1
                     py = height3 / 2 - (pred - angleRef) * 3000
                     If px < ScaleWidth3 And py < ScaleHeight3 And py > 0 Then bmp3.SetPixel(px, py, QBcolor(color3))
