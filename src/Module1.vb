@@ -571,7 +571,7 @@ Module Module1
             End If
 
             If ni < 1 Then
-                If profile = 1 Then Debug.Print(Str(ni) + "ax" + Str(ax(0)) + +Str(ay(0)) + "ax" + Str(ax(1)) + Str(ay(1)) + Str(ax(2)) + Str(ay(2)))
+                If profile = 1 Then Debug.Print(Str(ni) + "ax" + Str(ax(0)) + Str(ay(0)) + "ax" + Str(ax(1)) + Str(ay(1)) + Str(ax(2)) + Str(ay(2)))
             End If
 
             nrefresh = 100 ' Refreshinterval der Zeichnung
